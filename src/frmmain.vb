@@ -82,9 +82,7 @@ Public Class frmmain
                 For i = 0 To LVcontent.Items.Count - 1
                     a = a & LVcontent.Items(i).SubItems(1).Text & vbTab & LVcontent.Items(i).SubItems(3).Text & vbTab & LVcontent.Items(i).SubItems(5).Text & vbTab & LVcontent.Items(i).SubItems(6).Text & "件" & vbCrLf
                 Next
-                ' & binds looser than -, so the count written is Items.Count - 1. With 10 rows the
-                ' footer says 9.
-                StremWriter.Write(a & Format(Today, "yyyy-MM-dd") & "生成数据，共计" & LVcontent.Items.Count - 1 & "件宝贝，订单合计" & Me.TextBox2.Text & "元")
+                StremWriter.Write(a & Format(Today, "yyyy-MM-dd") & "生成数据，共计" & LVcontent.Items.Count & "件宝贝，订单合计" & Me.TextBox2.Text & "元")
                 StremWriter.Close()
                 FileStream.Close()
             End If
@@ -101,7 +99,7 @@ Public Class frmmain
                 For i = 0 To LVcontent.Items.Count - 1
                     a = a & LVcontent.Items(i).SubItems(1).Text & vbTab & LVcontent.Items(i).SubItems(3).Text & vbTab & LVcontent.Items(i).SubItems(5).Text & vbTab & LVcontent.Items(i).SubItems(6).Text & "件" & vbCrLf
                 Next
-                StremWriter.Write(a & Format(Today, "yyyy-MM-dd") & "生成数据，共计" & LVcontent.Items.Count - 1 & "件宝贝，订单合计" & Me.TextBox2.Text & "元")
+                StremWriter.Write(a & Format(Today, "yyyy-MM-dd") & "生成数据，共计" & LVcontent.Items.Count & "件宝贝，订单合计" & Me.TextBox2.Text & "元")
                 StremWriter.Close()
                 FileStream.Close()
             End If
@@ -119,7 +117,7 @@ Public Class frmmain
                     b = b & i + 1 & "," & LVcontent.Items(i).SubItems(1).Text & "," & LVcontent.Items(i).SubItems(3).Text & "," & LVcontent.Items(i).SubItems(5).Text & "," & LVcontent.Items(i).SubItems(6).Text & "件," & vbCrLf
                 Next
                 Dim a As String = "序号,商家编码,颜色,码数,数量" & vbCrLf & b
-                StremWriter.Write(a & Format(Today, "yyyy-MM-dd") & "生成数据，共计" & LVcontent.Items.Count - 1 & "件宝贝，订单合计" & Me.TextBox2.Text & "元")
+                StremWriter.Write(a & Format(Today, "yyyy-MM-dd") & "生成数据，共计" & LVcontent.Items.Count & "件宝贝，订单合计" & Me.TextBox2.Text & "元")
                 StremWriter.Close()
                 FileStream.Close()
             End If
