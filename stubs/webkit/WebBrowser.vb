@@ -121,7 +121,7 @@ Namespace Global.Mono.WebKit
             End Get
         End Property
 
-        ' The control's Refresh, which Windows Forms calls when it repaints, reloads the page.
+        ' The control's Refresh, which Windows Forms also calls by itself, reloads the page.
         Public Sub Reload(ByVal options As ReloadOption) Implements INavigation.Reload
             If index >= 0 Then Open(history(index))
         End Sub
