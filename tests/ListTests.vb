@@ -33,7 +33,7 @@ Public Class ListTests
         form.Btnsave.PerformClick()
         form.btnclear.PerformClick()
         form.Button8.PerformClick()
-        Assert.Equal({"1", "A1", "空", "白色", "空", "L", "2件", "空"}, form.LVcontent.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(cell) cell.Text))
+        Assert.Equal({"1", "A1", "空", "白色", "空", "L", "2件", "空"}, Row(form, 0))
         Assert.Equal({"1", "2"}, Column(form, 0))
     End Sub
 
@@ -46,10 +46,6 @@ Public Class ListTests
         form.Btndelcheck.PerformClick()
         Assert.Equal({"B2"}, Column(form, 1))
     End Sub
-
-    Shared Function Totals(ByVal form As frmmain) As String()
-        Return {form.TextBox1.Text, form.TextBox2.Text, form.TextBox3.Text, form.TextBox4.Text, form.TextBox5.Text}
-    End Function
 
     <Fact>
     Sub DeleteAllEmptiesTheListAndTheTotals()

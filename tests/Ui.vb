@@ -52,6 +52,15 @@ Public MustInherit Class Ui
         Return form.LVcontent.Items.Cast(Of ListViewItem).Select(Function(item) item.SubItems(index).Text).ToArray()
     End Function
 
+    Protected Shared Function Row(ByVal form As frmmain, ByVal index As Integer) As String()
+        Return form.LVcontent.Items(index).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(cell) cell.Text).ToArray()
+    End Function
+
+    ' The total boxes: amount, order total, postage, rows, orders.
+    Protected Shared Function Totals(ByVal form As frmmain) As String()
+        Return {form.TextBox1.Text, form.TextBox2.Text, form.TextBox3.Text, form.TextBox4.Text, form.TextBox5.Text}
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         ticker.Dispose()
         For Each form As Form In Application.OpenForms.Cast(Of Form).ToArray()

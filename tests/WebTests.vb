@@ -24,10 +24,10 @@ Public Class WebTests
         Open(form, List & query)
         form.Button4.PerformClick()
         Assert.Equal(15, form.LVcontent.Items.Count)
-        Assert.Equal({"1", "A100 ", "纯棉T恤", "白色", "35", "L", "1", "http://item.taobao.com/item.htm?id=1001"}, form.LVcontent.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(cell) cell.Text))
+        Assert.Equal({"1", "A100 ", "纯棉T恤", "白色", "35", "L", "1", "http://item.taobao.com/item.htm?id=1001"}, Row(form, 0))
         Assert.Equal({"B25", "蓝色", "30"}, {form.LVcontent.Items(1).SubItems(1).Text, form.LVcontent.Items(1).SubItems(3).Text, form.LVcontent.Items(1).SubItems(5).Text})
         Assert.Equal({"C300", ""}, {form.LVcontent.Items(6).SubItems(1).Text, form.LVcontent.Items(6).SubItems(5).Text})
-        Assert.Equal({"11", "15", "2070", "2120", "50"}, {form.TextBox5.Text, form.TextBox4.Text, form.TextBox1.Text, form.TextBox2.Text, form.TextBox3.Text})
+        Assert.Equal({"2070", "2120", "50", "15", "11"}, Totals(form))
         Assert.StartsWith(log, form.lbllog.Text)
     End Sub
 
@@ -36,7 +36,7 @@ Public Class WebTests
         Dim form As frmmain = Start()
         form.ChBsingle.Checked = True
         form.Button4.PerformClick()
-        Assert.Equal({"4", "6", "705", "725", "20"}, {form.TextBox5.Text, form.TextBox4.Text, form.TextBox1.Text, form.TextBox2.Text, form.TextBox3.Text})
+        Assert.Equal({"705", "725", "20", "6", "4"}, Totals(form))
     End Sub
 
     <Fact>
