@@ -160,6 +160,7 @@ Public Class frmmain
         If times >= 1000 Then
             MsgBox("试用0次数已用完，获取正式版本无限制、软件内置广告、软件定制请联系service@mail.example,电话13900000000，QQ10001000")
             Application.Exit()
+            Exit Sub
         End If
         MsgBox("現在剩下:" & (1000 - times) & "次使用机会，好好珍惜！获取正式版本无限制、软件内置广告、软件定制请联系邮箱：service@mail.example，电话13900000000，QQ10001000")
         '读出注册项目的数据。第一个参数是软件的名称，第二个参数是保存在注册表的主键名称，第三个参数是注册项目名称，第四个参数是不能省略的默认值

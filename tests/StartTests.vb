@@ -25,7 +25,8 @@ Public Class StartTests
     <Fact>
     Sub TheTrialEndsAtAThousandUses()
         Dim form As frmmain = Start(1000)
-        Assert.StartsWith("试用0次数已用完", Messages(0))
+        Assert.StartsWith("试用0次数已用完", Assert.Single(Messages))
+        Assert.Equal("1000", GetSetting("MyApp", "set", "times"))
         Assert.False(form.Visible)
     End Sub
 
