@@ -168,24 +168,27 @@ Public Class frmmain
         SaveSetting("MyApp", "set", "times", CStr(times))   '将变量值写入注册表项
         WebBrowser1.Navigate("http://trade.taobao.com/trade/itemlist/list_sold_items.htm?spm=a1z0e.1.10032.2.U4wa3v&user_type=1&_fmt.q._0.c=ALL&_fmt.q._0.au=PAID&event_submit_do_query=1&action=itemlist%2Fquery_action")
 
-        Dim wc As New Net.WebClient
-        Dim html = System.Text.Encoding.GetEncoding("utf-8").GetString(wc.DownloadData("http://www.onlinedown.net/soft/575840.htm"))
-        Dim aTime As Date
-        aTime = "2014-11-28"
-        ' The text before "更新内容" in the page description is expected to be a date. DateTime.Parse
-        ' below throws if it is not.
-        Dim gengxin As String = System.Text.RegularExpressions.Regex.Match(html, "<meta name=""description"" content=""([\S\s]*?)更新内容").Groups(1).Value
-        gengxin = Replace(gengxin, vbTab, "")
-        gengxin = Replace(gengxin, " ", "")
-        MsgBox(gengxin)
-        Dim xintime As String = Format(DateTime.Parse(gengxin), "yyyy-MM-dd")
-        ' A site date later than the build date in aTime sets "有新版本". Button1_Click branches on
-        ' these exact texts, so change both together.
-        If DateTime.Compare(aTime, CDate(gengxin)) >= 0 Then
-            Button1.Text = "更新内容"
-        Else
-            Button1.Text = "有新版本"
-        End If
+        Try
+            Dim wc As New Net.WebClient
+            Dim html = System.Text.Encoding.GetEncoding("utf-8").GetString(wc.DownloadData("http://www.onlinedown.net/soft/575840.htm"))
+            Dim aTime As Date
+            aTime = "2014-11-28"
+            ' The text before "更新内容" in the page description is expected to be a date. Without the
+            ' site, or without a date there, Button1 keeps its text.
+            Dim gengxin As String = System.Text.RegularExpressions.Regex.Match(html, "<meta name=""description"" content=""([\S\s]*?)更新内容").Groups(1).Value
+            gengxin = Replace(gengxin, vbTab, "")
+            gengxin = Replace(gengxin, " ", "")
+            MsgBox(gengxin)
+            Dim xintime As String = Format(DateTime.Parse(gengxin), "yyyy-MM-dd")
+            ' A site date later than the build date in aTime sets "有新版本". Button1_Click branches on
+            ' these exact texts, so change both together.
+            If DateTime.Compare(aTime, CDate(gengxin)) >= 0 Then
+                Button1.Text = "更新内容"
+            Else
+                Button1.Text = "有新版本"
+            End If
+        Catch
+        End Try
 
     End Sub
     '官方博客
@@ -194,7 +197,9 @@ Public Class frmmain
     End Sub
 
     Private Sub Btnadvice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btnadvice.Click
-
+        ' As in Button4: without max_page, or with a wait that is not a number, the failing
+        ' statement is skipped and no page is opened.
+        On Error Resume Next
         If InStr(WebBrowser1.Document.Body.InnerHtml, "显示更多页码") <> 0 Then
 
             Dim element As HtmlElement
@@ -363,7 +368,7 @@ Public Class frmmain
         On Error Resume Next
         Me.lbllog.Text = "加载中,请耐心等待！"
         Me.TabControl1.SelectedIndex = 0
-        Dim tototal, total, totalpost As Integer
+        Dim tototal, total, totalpost As Decimal
 
         ' Only the sold-items page is scanned. Elsewhere the user is told to log in and is sent
         ' there.
@@ -426,9 +431,8 @@ Public Class frmmain
                     Dim i As Integer
                     For i = 0 To m_sourceUrl1.Count - 1
                         Dim num As String = m_sourceUrl1.Item(i).Value
-                        ' Adding the captured text to an Integer goes through Double and rounds to
-                        ' even, so "12.5" adds 12 and "13.5" adds 14. An empty capture fails to
-                        ' convert, and under On Error Resume Next that order adds nothing.
+                        ' An empty capture fails to convert, and under On Error Resume Next that
+                        ' order adds nothing.
                         tototal = tototal + Regex.Match(num, "<STRONG class=J_OrderPrice>([\S\s]*?)</STRONG>").Groups(1).Value
                         totalpost = totalpost + Regex.Match(num, "<SPAN class=J_PostFee>([\S\s]*?)</SPAN>").Groups(1).Value
                     Next
@@ -446,9 +450,8 @@ Public Class frmmain
                         lvitem.Text = LVcontent.Items.Count + 1
                         Dim hello As String = m_sourceUrl.Item(x).Value
                         Dim numcode As String = System.Text.RegularExpressions.Regex.Match(hello, "商家编码:([\S\s]*?)</DIV>").Groups(1).Value
-                        ' Every ".0" is removed, not only a trailing one: "1020.0" becomes "1020",
-                        ' and "A1.05" becomes "A15".
-                        numcode = Replace(numcode, ".0", "")
+                        ' Only a trailing ".0" is removed: "1020.0" becomes "1020", "A1.05" stays.
+                        numcode = Regex.Replace(numcode, "\.0$", "")
                         Dim goodsname As String = System.Text.RegularExpressions.Regex.Match(hello, "<DIV class=desc>([\S\s]*?)<BR><A").Groups(1).Value
                         goodsname = System.Text.RegularExpressions.Regex.Match(goodsname, "target=_blank>([\S\s]*?)</A>").Groups(1).Value
                         Dim goodscolor As String = System.Text.RegularExpressions.Regex.Match(hello, "<DIV class=props><SPAN>([\S\s]*?)</SPAN>").Groups(1).Value
@@ -525,7 +528,7 @@ Public Class frmmain
                     lvitem.Text = LVcontent.Items.Count + 1
                     Dim hello As String = m_sourceUrl.Item(x).Value
                     Dim numcode As String = System.Text.RegularExpressions.Regex.Match(hello, "商家编码:([\S\s]*?)</DIV>").Groups(1).Value
-                    numcode = Replace(numcode, ".0", "")
+                    numcode = Regex.Replace(numcode, "\.0$", "")
                     Dim goodsname As String = System.Text.RegularExpressions.Regex.Match(hello, "<DIV class=desc>([\S\s]*?)<BR><A").Groups(1).Value
                     goodsname = System.Text.RegularExpressions.Regex.Match(goodsname, "target=_blank>([\S\s]*?)</A>").Groups(1).Value
                     Dim goodscolor As String = System.Text.RegularExpressions.Regex.Match(hello, "<DIV class=props><SPAN>([\S\s]*?)</SPAN>").Groups(1).Value
@@ -583,9 +586,15 @@ Public Class frmmain
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
 
         Dim wc As New Net.WebClient
-        Dim html = System.Text.Encoding.GetEncoding("utf-8").GetString(wc.DownloadData("http://www.onlinedown.net/soft/575840.htm"))
+        Dim html As String
+        Try
+            html = System.Text.Encoding.GetEncoding("utf-8").GetString(wc.DownloadData("http://www.onlinedown.net/soft/575840.htm"))
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
         'Download
-        Dim FileStream As New FileStream("c:\1.txt", FileMode.OpenOrCreate)
+        Dim FileStream As New FileStream("c:\1.txt", FileMode.Create)
         Dim StremWriter As New StreamWriter(FileStream, System.Text.Encoding.Default)
 
         Dim a As String = Nothing
@@ -600,9 +609,8 @@ Public Class frmmain
    
     Private Sub LVcontent_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles LVcontent.ItemCheck
         On Error Resume Next
-        ' Opens column 7 of the first selected row. With no row selected, the index fails and the
-        ' call is skipped.
-        WebBrowser1.Navigate(LVcontent.SelectedItems(0).SubItems(7).Text)
+        ' Opens column 7 of the row whose box was clicked.
+        WebBrowser1.Navigate(LVcontent.Items(e.Index).SubItems(7).Text)
 
     End Sub
 
@@ -610,7 +618,13 @@ Public Class frmmain
         ' Must match the texts set in frmmain_Load.
         If Button1.Text = "更新内容" Then
             Dim wc As New Net.WebClient
-            Dim html = System.Text.Encoding.GetEncoding("utf-8").GetString(wc.DownloadData("http://www.onlinedown.net/soft/575840.htm"))
+            Dim html As String
+            Try
+                html = System.Text.Encoding.GetEncoding("utf-8").GetString(wc.DownloadData("http://www.onlinedown.net/soft/575840.htm"))
+            Catch ex As Exception
+                MsgBox(ex.Message)
+                Exit Sub
+            End Try
             Dim gengxin As String
             gengxin = System.Text.RegularExpressions.Regex.Match(html, "<div class=""dTxt"">([\S\s]*?)</div>").Groups(1).Value
             gengxin = Replace(gengxin, "<p>", "")

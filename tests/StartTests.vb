@@ -1,3 +1,5 @@
+Imports System.Net
+
 Public Class StartTests
     Inherits Ui
 
@@ -10,15 +12,51 @@ Public Class StartTests
         Assert.Equal("更新内容", form.Button1.Text)
     End Sub
 
-    <Fact>
-    Sub ALaterSiteDateOffersTheNewVersion()
+    ' A later date offers the new version; a page without a date leaves the button as it is.
+    <Theory>
+    <InlineData("2014-11-29", "有新版本")>
+    <InlineData("新版式", "更新内容")>
+    Sub TheSiteDateSetsTheUpdateButton(ByVal firstLine As String, ByVal text As String)
         Dim soft As String = Path.Combine(Environment.GetEnvironmentVariable("STUB_DATA"), "soft.txt")
         Dim kept As String = File.ReadAllText(soft)
         Try
-            File.WriteAllText(soft, "2014-11-29" & vbLf & "新版本")
-            Assert.Equal("有新版本", Start().Button1.Text)
+            File.WriteAllText(soft, firstLine & vbLf & "新版本")
+            Dim form As frmmain = Start()
+            Assert.True(form.Visible)
+            Assert.Equal(text, form.Button1.Text)
         Finally
             File.WriteAllText(soft, kept)
+        End Try
+    End Sub
+
+    ' Sends the update site's requests to a closed port, as when the site cannot be reached.
+    Class NoUpdateSite
+        Implements IWebProxy
+        ReadOnly kept As IWebProxy = WebRequest.DefaultWebProxy
+
+        Public Function GetProxy(ByVal destination As Uri) As Uri Implements IWebProxy.GetProxy
+            Return If(destination.Host = "www.onlinedown.net", New Uri("http://127.0.0.1:1/"), kept.GetProxy(destination))
+        End Function
+
+        Public Function IsBypassed(ByVal host As Uri) As Boolean Implements IWebProxy.IsBypassed
+            Return False
+        End Function
+
+        Public Property Credentials As ICredentials Implements IWebProxy.Credentials
+    End Class
+
+    <Fact>
+    Sub WithoutTheUpdateSiteTheWindowOpensAndTheButtonSaysSo()
+        Dim kept As IWebProxy = WebRequest.DefaultWebProxy
+        WebRequest.DefaultWebProxy = New NoUpdateSite
+        Try
+            Dim form As frmmain = Start()
+            Assert.True(form.Visible)
+            Assert.Single(Messages)
+            form.Button1.PerformClick()
+            Assert.Equal(2, Messages.Count)
+        Finally
+            WebRequest.DefaultWebProxy = kept
         End Try
     End Sub
 

@@ -25,9 +25,9 @@ Public Class WebTests
         form.Button4.PerformClick()
         Assert.Equal(15, form.LVcontent.Items.Count)
         Assert.Equal({"1", "A100 ", "纯棉T恤", "白色", "35", "L", "1", "http://item.taobao.com/item.htm?id=1001"}, Row(form, 0))
-        Assert.Equal({"B25", "蓝色", "30"}, {form.LVcontent.Items(1).SubItems(1).Text, form.LVcontent.Items(1).SubItems(3).Text, form.LVcontent.Items(1).SubItems(5).Text})
+        Assert.Equal({"B2.05", "蓝色", "30"}, {form.LVcontent.Items(1).SubItems(1).Text, form.LVcontent.Items(1).SubItems(3).Text, form.LVcontent.Items(1).SubItems(5).Text})
         Assert.Equal({"C300", ""}, {form.LVcontent.Items(6).SubItems(1).Text, form.LVcontent.Items(6).SubItems(5).Text})
-        Assert.Equal({"2070", "2120", "50", "15", "11"}, Totals(form))
+        Assert.Equal({"2070.5", "2121", "50.5", "15", "11"}, Totals(form))
         Assert.StartsWith(log, form.lbllog.Text)
     End Sub
 
@@ -36,7 +36,7 @@ Public Class WebTests
         Dim form As frmmain = Start()
         form.ChBsingle.Checked = True
         form.Button4.PerformClick()
-        Assert.Equal({"705", "725", "20", "6", "4"}, Totals(form))
+        Assert.Equal({"705.5", "726", "20.5", "6", "4"}, Totals(form))
     End Sub
 
     <Fact>
@@ -47,6 +47,15 @@ Public Class WebTests
         Assert.Equal("请登录淘宝后或者进入""买家中心""页面中的""已卖出的宝贝""！", Messages.Last)
         Assert.StartsWith(List, form.WebBrowser1.Url.AbsoluteUri)
         Assert.Empty(form.LVcontent.Items)
+    End Sub
+
+    <Fact>
+    Sub TurningPagesAwayFromTheListOpensNothing()
+        Dim form As frmmain = Start()
+        Open(form, "http://myshop.example/")
+        form.Btnadvice.Visible = True
+        form.Btnadvice.PerformClick()
+        Assert.Equal("http://myshop.example/", form.WebBrowser1.Url.AbsoluteUri)
     End Sub
 
     <Fact>
@@ -66,13 +75,13 @@ Public Class WebTests
     End Sub
 
     <Fact>
-    Sub CheckingARowOpensTheSelectedRowsDetailPage()
+    Sub CheckingARowOpensItsDetailPage()
         Dim form As frmmain = Start()
         form.TabControl1.SelectedIndex = 1
         AddRow(form, "A1", "白色", "L", "1", "http://item.taobao.com/item.htm?id=1001")
         AddRow(form, "C3", "红色", "S", "1", "http://item.taobao.com/item.htm?id=1005")
         form.LVcontent.Items(1).Selected = True
         form.LVcontent.Items(0).Checked = True
-        Assert.Equal("http://item.taobao.com/item.htm?id=1005", form.WebBrowser1.Url.AbsoluteUri)
+        Assert.Equal("http://item.taobao.com/item.htm?id=1001", form.WebBrowser1.Url.AbsoluteUri)
     End Sub
 End Class
