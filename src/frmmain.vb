@@ -54,9 +54,7 @@ Public Class frmmain
     ''' </summary>
     Public Sub Delay(ByVal time As Integer)
         Dim j As Integer
-        Dim i As Integer
-        i = time
-        For j = 0 To i
+        For j = 0 To time
             Application.DoEvents()
         Next
     End Sub
@@ -179,7 +177,6 @@ Public Class frmmain
             gengxin = Replace(gengxin, vbTab, "")
             gengxin = Replace(gengxin, " ", "")
             MsgBox(gengxin)
-            Dim xintime As String = Format(DateTime.Parse(gengxin), "yyyy-MM-dd")
             ' A site date later than the build date in aTime sets "有新版本". Button1_Click branches on
             ' these exact texts, so change both together.
             If DateTime.Compare(aTime, CDate(gengxin)) >= 0 Then
@@ -277,9 +274,7 @@ Public Class frmmain
             Form2.Show()
         Else
             '读文件
-            Dim tempfilename As String = "c:\taodata.txt"
-            Dim b As Integer = 0
-            Dim FileStream As New FileStream(tempfilename, FileMode.Open)          '打开文件
+            Dim FileStream As New FileStream(tempfile, FileMode.Open)          '打开文件
             Dim StreamReader As New StreamReader(FileStream)
             FileText = StreamReader.ReadToEnd()
             FileStream.Close()             '“关闭文件”读取结束，否则文件不能访问
@@ -423,7 +418,6 @@ Public Class frmmain
                     Dim FileText As String = ""
                     FileText = WebBrowser1.Document.Body.InnerHtml
 
-                    Dim Amount As String = Regex.Match(FileText, "next-page><A onclick([\S\s]*?)J_uppage_durex").Groups(1).Value '获取关键字
                     ' Each match is one order's price cell, whose order total and postage are
                     ' summed below.
                     Dim regex1 As New Regex("<TD class=order-price([\S\s]*?)</TD></TR>")    '获取正则表达式
@@ -596,11 +590,7 @@ Public Class frmmain
         'Download
         Dim FileStream As New FileStream("c:\1.txt", FileMode.Create)
         Dim StremWriter As New StreamWriter(FileStream, System.Text.Encoding.Default)
-
-        Dim a As String = Nothing
-
-        a = html
-        StremWriter.Write(a)
+        StremWriter.Write(html)
         StremWriter.Close()
         FileStream.Close()
 
@@ -660,7 +650,6 @@ Public Class frmmain
             If sr IsNot Nothing Then
                 Dim line As String
                 Dim ary() As String
-                Dim i As Integer
                 While Not sr.EndOfStream
                     Dim lvitem As ListViewItem = New ListViewItem()
                     line = sr.ReadLine()
@@ -682,7 +671,6 @@ Public Class frmmain
                         .SubItems.Add("空")
                     End With
                     Me.LVcontent.Items.Add(lvitem)
-                    i += 1
                 End While
                 For y = LVcontent.Items.Count - 1 To 0 Step -1
                     ' Drops the header and footer rows, whose first field is not a number. This
