@@ -73,15 +73,15 @@ Public Class frmmain
                 Dim FileStream As New FileStream(tempfilename, FileMode.Create)
                 ' Encoding.Default writes in the system ANSI code page, which Button8 expects when
                 ' reading back.
-                Dim StremWriter As New StreamWriter(FileStream, System.Text.Encoding.Default)
+                Dim StreamWriter As New StreamWriter(FileStream, System.Text.Encoding.Default)
 
                 Dim a As String = Nothing
                 Dim i As Integer
                 For i = 0 To LVcontent.Items.Count - 1
                     a = a & LVcontent.Items(i).SubItems(1).Text & vbTab & LVcontent.Items(i).SubItems(3).Text & vbTab & LVcontent.Items(i).SubItems(5).Text & vbTab & LVcontent.Items(i).SubItems(6).Text & "件" & vbCrLf
                 Next
-                StremWriter.Write(a & Format(Today, "yyyy-MM-dd") & "生成数据，共计" & LVcontent.Items.Count & "件宝贝，订单合计" & Me.TextBox2.Text & "元")
-                StremWriter.Close()
+                StreamWriter.Write(a & Format(Today, "yyyy-MM-dd") & "生成数据，共计" & LVcontent.Items.Count & "件宝贝，订单合计" & Me.TextBox2.Text & "元")
+                StreamWriter.Close()
                 FileStream.Close()
             End If
         ElseIf CmBgeshi.Text = ".doc文档" Then
@@ -89,7 +89,7 @@ Public Class frmmain
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim tempfilename As String = SaveFileDialog1.FileName
                 Dim FileStream As New FileStream(tempfilename, FileMode.Create)
-                Dim StremWriter As New StreamWriter(FileStream, System.Text.Encoding.Default)
+                Dim StreamWriter As New StreamWriter(FileStream, System.Text.Encoding.Default)
 
                 Dim a As String = Nothing
 
@@ -97,8 +97,8 @@ Public Class frmmain
                 For i = 0 To LVcontent.Items.Count - 1
                     a = a & LVcontent.Items(i).SubItems(1).Text & vbTab & LVcontent.Items(i).SubItems(3).Text & vbTab & LVcontent.Items(i).SubItems(5).Text & vbTab & LVcontent.Items(i).SubItems(6).Text & "件" & vbCrLf
                 Next
-                StremWriter.Write(a & Format(Today, "yyyy-MM-dd") & "生成数据，共计" & LVcontent.Items.Count & "件宝贝，订单合计" & Me.TextBox2.Text & "元")
-                StremWriter.Close()
+                StreamWriter.Write(a & Format(Today, "yyyy-MM-dd") & "生成数据，共计" & LVcontent.Items.Count & "件宝贝，订单合计" & Me.TextBox2.Text & "元")
+                StreamWriter.Close()
                 FileStream.Close()
             End If
         ElseIf CmBgeshi.Text = ".csv文档" Then
@@ -106,7 +106,7 @@ Public Class frmmain
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim tempfilename As String = SaveFileDialog1.FileName
                 Dim FileStream As New FileStream(tempfilename, FileMode.Create)
-                Dim StremWriter As New StreamWriter(FileStream, System.Text.Encoding.Default)
+                Dim StreamWriter As New StreamWriter(FileStream, System.Text.Encoding.Default)
                 Dim b As String = Nothing
                 Dim i As Integer
                 For i = 0 To LVcontent.Items.Count - 1
@@ -115,8 +115,8 @@ Public Class frmmain
                     b = b & i + 1 & "," & LVcontent.Items(i).SubItems(1).Text & "," & LVcontent.Items(i).SubItems(3).Text & "," & LVcontent.Items(i).SubItems(5).Text & "," & LVcontent.Items(i).SubItems(6).Text & "件," & vbCrLf
                 Next
                 Dim a As String = "序号,商家编码,颜色,码数,数量" & vbCrLf & b
-                StremWriter.Write(a & Format(Today, "yyyy-MM-dd") & "生成数据，共计" & LVcontent.Items.Count & "件宝贝，订单合计" & Me.TextBox2.Text & "元")
-                StremWriter.Close()
+                StreamWriter.Write(a & Format(Today, "yyyy-MM-dd") & "生成数据，共计" & LVcontent.Items.Count & "件宝贝，订单合计" & Me.TextBox2.Text & "元")
+                StreamWriter.Close()
                 FileStream.Close()
             End If
         End If
@@ -285,13 +285,13 @@ Public Class frmmain
                 ' occurrence of old with new in the merchant code. Rules run in file order, so a
                 ' later rule sees the output of an earlier one.
                 Dim regex1 As New Regex("将([\S\s]*?)""")    '获取正则表达式
-                Dim m_sourceUrl1 As MatchCollection = regex1.Matches(FileText)
+                Dim rules As MatchCollection = regex1.Matches(FileText)
                 Dim ii As Integer
-                For ii = 0 To m_sourceUrl1.Count - 1
-                    Dim aa As String = m_sourceUrl1.Item(ii).Value
-                    Dim bb As String = System.Text.RegularExpressions.Regex.Match(aa, "将([\S\s]*?)改为").Groups(1).Value
-                    Dim cc As String = System.Text.RegularExpressions.Regex.Match(aa, "改为([\S\s]*?)""").Groups(1).Value
-                    LVcontent.Items(i).SubItems(1).Text = Replace(LVcontent.Items(i).SubItems(1).Text, bb, cc)
+                For ii = 0 To rules.Count - 1
+                    Dim rule As String = rules.Item(ii).Value
+                    Dim oldtext As String = System.Text.RegularExpressions.Regex.Match(rule, "将([\S\s]*?)改为").Groups(1).Value
+                    Dim newtext As String = System.Text.RegularExpressions.Regex.Match(rule, "改为([\S\s]*?)""").Groups(1).Value
+                    LVcontent.Items(i).SubItems(1).Text = Replace(LVcontent.Items(i).SubItems(1).Text, oldtext, newtext)
                 Next
 
                 ' Spaces are stripped only after all rules have run, so a rule's old text must
@@ -363,7 +363,7 @@ Public Class frmmain
         On Error Resume Next
         Me.lbllog.Text = "加载中,请耐心等待！"
         Me.TabControl1.SelectedIndex = 0
-        Dim tototal, total, totalpost As Decimal
+        Dim ordertotal, total, totalpost As Decimal
 
         ' Only the sold-items page is scanned. Elsewhere the user is told to log in and is sent
         ' there.
@@ -421,49 +421,49 @@ Public Class frmmain
                     ' Each match is one order's price cell, whose order total and postage are
                     ' summed below.
                     Dim regex1 As New Regex("<TD class=order-price([\S\s]*?)</TD></TR>")    '获取正则表达式
-                    Dim m_sourceUrl1 As MatchCollection = regex1.Matches(FileText)
+                    Dim orders As MatchCollection = regex1.Matches(FileText)
                     Dim i As Integer
-                    For i = 0 To m_sourceUrl1.Count - 1
-                        Dim num As String = m_sourceUrl1.Item(i).Value
+                    For i = 0 To orders.Count - 1
+                        Dim orderprice As String = orders.Item(i).Value
                         ' An empty capture fails to convert, and under On Error Resume Next that
                         ' order adds nothing.
-                        tototal = tototal + Regex.Match(num, "<STRONG class=J_OrderPrice>([\S\s]*?)</STRONG>").Groups(1).Value
-                        totalpost = totalpost + Regex.Match(num, "<SPAN class=J_PostFee>([\S\s]*?)</SPAN>").Groups(1).Value
+                        ordertotal = ordertotal + Regex.Match(orderprice, "<STRONG class=J_OrderPrice>([\S\s]*?)</STRONG>").Groups(1).Value
+                        totalpost = totalpost + Regex.Match(orderprice, "<SPAN class=J_PostFee>([\S\s]*?)</SPAN>").Groups(1).Value
                     Next
 
                     ' The text and the count are added as numbers, so "3" plus 2 orders shows 5.
-                    Me.TextBox5.Text = Me.TextBox5.Text + m_sourceUrl1.Count
+                    Me.TextBox5.Text = Me.TextBox5.Text + orders.Count
                     ' Each match is one item line within an order and gives one list row.
                     Dim regex2 As New Regex("<DIV class=pic-info>([\S\s]*?)<BR></TD>")    '获取正则表达式
-                    Dim m_sourceUrl As MatchCollection = regex2.Matches(FileText)
+                    Dim goodslist As MatchCollection = regex2.Matches(FileText)
                     Dim x As Integer
-                    For x = 0 To m_sourceUrl.Count - 1
+                    For x = 0 To goodslist.Count - 1
                         Dim lvitem As ListViewItem = New ListViewItem()
                         ' The sequence number is the row count at the time the row is added.
                         ' Deleting or merging rows does not renumber.
                         lvitem.Text = LVcontent.Items.Count + 1
-                        Dim hello As String = m_sourceUrl.Item(x).Value
-                        Dim numcode As String = System.Text.RegularExpressions.Regex.Match(hello, "商家编码:([\S\s]*?)</DIV>").Groups(1).Value
+                        Dim goods As String = goodslist.Item(x).Value
+                        Dim numcode As String = System.Text.RegularExpressions.Regex.Match(goods, "商家编码:([\S\s]*?)</DIV>").Groups(1).Value
                         ' Only a trailing ".0" is removed: "1020.0" becomes "1020", "A1.05" stays.
                         numcode = Regex.Replace(numcode, "\.0$", "")
-                        Dim goodsname As String = System.Text.RegularExpressions.Regex.Match(hello, "<DIV class=desc>([\S\s]*?)<BR><A").Groups(1).Value
+                        Dim goodsname As String = System.Text.RegularExpressions.Regex.Match(goods, "<DIV class=desc>([\S\s]*?)<BR><A").Groups(1).Value
                         goodsname = System.Text.RegularExpressions.Regex.Match(goodsname, "target=_blank>([\S\s]*?)</A>").Groups(1).Value
-                        Dim goodscolor As String = System.Text.RegularExpressions.Regex.Match(hello, "<DIV class=props><SPAN>([\S\s]*?)</SPAN>").Groups(1).Value
+                        Dim goodscolor As String = System.Text.RegularExpressions.Regex.Match(goods, "<DIV class=props><SPAN>([\S\s]*?)</SPAN>").Groups(1).Value
                         ' Keeps the text after the first colon, so "颜色分类:红色" becomes "红色". With no
                         ' colon, InStr returns 0 and the whole text is kept.
                         goodscolor = Strings.Right(goodscolor, goodscolor.Length - InStr(goodscolor, ":"))
                         goodscolor = Replace(goodscolor, "图片色", "")
                         goodscolor = Replace(goodscolor, "图色", "")
                         goodscolor = Replace(goodscolor, " ", "")
-                        Dim price As String = System.Text.RegularExpressions.Regex.Match(hello, "<TD class=price title=([\S\s]*?)>").Groups(1).Value
+                        Dim price As String = System.Text.RegularExpressions.Regex.Match(goods, "<TD class=price title=([\S\s]*?)>").Groups(1).Value
                         ' Size is taken from the SPAN that directly follows another SPAN, so it
                         ' depends on colour being listed first.
-                        Dim number As String = System.Text.RegularExpressions.Regex.Match(hello, "</SPAN><SPAN>([\S\s]*?)</SPAN>").Groups(1).Value
-                        number = Strings.Right(number, number.Length - InStr(number, ":"))
-                        number = Replace(number, "均码", "")
-                        number = Replace(number, " ", "")
-                        Dim amout1 As String = System.Text.RegularExpressions.Regex.Match(hello, "<TD class=num title=([\S\s]*?)>").Groups(1).Value
-                        Dim detailedpage As String = System.Text.RegularExpressions.Regex.Match(hello, "查看宝贝详情 href=""([\S\s]*?)"" target=_blank><IMG alt=查看宝贝详情").Groups(1).Value
+                        Dim goodssize As String = System.Text.RegularExpressions.Regex.Match(goods, "</SPAN><SPAN>([\S\s]*?)</SPAN>").Groups(1).Value
+                        goodssize = Strings.Right(goodssize, goodssize.Length - InStr(goodssize, ":"))
+                        goodssize = Replace(goodssize, "均码", "")
+                        goodssize = Replace(goodssize, " ", "")
+                        Dim amount As String = System.Text.RegularExpressions.Regex.Match(goods, "<TD class=num title=([\S\s]*?)>").Groups(1).Value
+                        Dim detailedpage As String = System.Text.RegularExpressions.Regex.Match(goods, "查看宝贝详情 href=""([\S\s]*?)"" target=_blank><IMG alt=查看宝贝详情").Groups(1).Value
                         ' This sub-item order fixes the columns every other handler reads by
                         ' index: 1 code, 2 name, 3 colour, 4 price, 5 size, 6 quantity, 7 detail
                         ' page. Keep it in step with the headers and with the CSV reader.
@@ -472,8 +472,8 @@ Public Class frmmain
                             .SubItems.Add(goodsname)
                             .SubItems.Add(goodscolor)
                             .SubItems.Add(price)
-                            .SubItems.Add(number)
-                            .SubItems.Add(amout1)
+                            .SubItems.Add(goodssize)
+                            .SubItems.Add(amount)
                             .SubItems.Add(detailedpage)
                         End With
                         Me.LVcontent.Items.Add(lvitem)
@@ -495,7 +495,7 @@ Public Class frmmain
                 Me.lbllog.Text = "共" & b & "页，共用时" & t & "秒!"
                 Me.TextBox4.Text = Me.LVcontent.Items.Count
                 Me.TextBox1.Text = total
-                Me.TextBox2.Text = Me.TextBox2.Text + tototal
+                Me.TextBox2.Text = Me.TextBox2.Text + ordertotal
                 Me.TextBox3.Text = Me.TextBox3.Text + totalpost
 
             Else
@@ -505,45 +505,45 @@ Public Class frmmain
                 FileText = WebBrowser1.Document.Body.InnerHtml
 
                 Dim regex1 As New Regex("<TD class=order-price([\S\s]*?)</TD></TR>")    '获取正则表达式
-                Dim m_sourceUrl1 As MatchCollection = regex1.Matches(FileText)
+                Dim orders As MatchCollection = regex1.Matches(FileText)
                 Dim i As Integer
-                For i = 0 To m_sourceUrl1.Count - 1
-                    Dim num As String = m_sourceUrl1.Item(i).Value
-                    tototal = tototal + Regex.Match(num, "<STRONG class=J_OrderPrice>([\S\s]*?)</STRONG>").Groups(1).Value
-                    totalpost = totalpost + Regex.Match(num, "<SPAN class=J_PostFee>([\S\s]*?)</SPAN>").Groups(1).Value
+                For i = 0 To orders.Count - 1
+                    Dim orderprice As String = orders.Item(i).Value
+                    ordertotal = ordertotal + Regex.Match(orderprice, "<STRONG class=J_OrderPrice>([\S\s]*?)</STRONG>").Groups(1).Value
+                    totalpost = totalpost + Regex.Match(orderprice, "<SPAN class=J_PostFee>([\S\s]*?)</SPAN>").Groups(1).Value
                 Next
 
 
                 Dim regex2 As New Regex("<DIV class=pic-info>([\S\s]*?)<BR></TD>")    '获取正则表达式
-                Dim m_sourceUrl As MatchCollection = regex2.Matches(FileText)
+                Dim goodslist As MatchCollection = regex2.Matches(FileText)
                 Dim x As Integer
-                For x = 0 To m_sourceUrl.Count - 1
+                For x = 0 To goodslist.Count - 1
                     Dim lvitem As ListViewItem = New ListViewItem()
                     lvitem.Text = LVcontent.Items.Count + 1
-                    Dim hello As String = m_sourceUrl.Item(x).Value
-                    Dim numcode As String = System.Text.RegularExpressions.Regex.Match(hello, "商家编码:([\S\s]*?)</DIV>").Groups(1).Value
+                    Dim goods As String = goodslist.Item(x).Value
+                    Dim numcode As String = System.Text.RegularExpressions.Regex.Match(goods, "商家编码:([\S\s]*?)</DIV>").Groups(1).Value
                     numcode = Regex.Replace(numcode, "\.0$", "")
-                    Dim goodsname As String = System.Text.RegularExpressions.Regex.Match(hello, "<DIV class=desc>([\S\s]*?)<BR><A").Groups(1).Value
+                    Dim goodsname As String = System.Text.RegularExpressions.Regex.Match(goods, "<DIV class=desc>([\S\s]*?)<BR><A").Groups(1).Value
                     goodsname = System.Text.RegularExpressions.Regex.Match(goodsname, "target=_blank>([\S\s]*?)</A>").Groups(1).Value
-                    Dim goodscolor As String = System.Text.RegularExpressions.Regex.Match(hello, "<DIV class=props><SPAN>([\S\s]*?)</SPAN>").Groups(1).Value
+                    Dim goodscolor As String = System.Text.RegularExpressions.Regex.Match(goods, "<DIV class=props><SPAN>([\S\s]*?)</SPAN>").Groups(1).Value
                     goodscolor = Strings.Right(goodscolor, goodscolor.Length - InStr(goodscolor, ":"))
                     goodscolor = Replace(goodscolor, "图片色", "")
                     goodscolor = Replace(goodscolor, "图色", "")
                     goodscolor = Replace(goodscolor, " ", "")
-                    Dim price As String = System.Text.RegularExpressions.Regex.Match(hello, "<TD class=price title=([\S\s]*?)>").Groups(1).Value
-                    Dim number As String = System.Text.RegularExpressions.Regex.Match(hello, "</SPAN><SPAN>([\S\s]*?)</SPAN>").Groups(1).Value
-                    number = Strings.Right(number, number.Length - InStr(number, ":"))
-                    number = Replace(number, "均码", "")
-                    number = Replace(number, " ", "")
-                    Dim amout1 As String = System.Text.RegularExpressions.Regex.Match(hello, "<TD class=num title=([\S\s]*?)>").Groups(1).Value
-                    Dim detailedpage As String = System.Text.RegularExpressions.Regex.Match(hello, "查看宝贝详情 href=""([\S\s]*?)"" target=_blank><IMG alt=查看宝贝详情").Groups(1).Value
+                    Dim price As String = System.Text.RegularExpressions.Regex.Match(goods, "<TD class=price title=([\S\s]*?)>").Groups(1).Value
+                    Dim goodssize As String = System.Text.RegularExpressions.Regex.Match(goods, "</SPAN><SPAN>([\S\s]*?)</SPAN>").Groups(1).Value
+                    goodssize = Strings.Right(goodssize, goodssize.Length - InStr(goodssize, ":"))
+                    goodssize = Replace(goodssize, "均码", "")
+                    goodssize = Replace(goodssize, " ", "")
+                    Dim amount As String = System.Text.RegularExpressions.Regex.Match(goods, "<TD class=num title=([\S\s]*?)>").Groups(1).Value
+                    Dim detailedpage As String = System.Text.RegularExpressions.Regex.Match(goods, "查看宝贝详情 href=""([\S\s]*?)"" target=_blank><IMG alt=查看宝贝详情").Groups(1).Value
                     With lvitem
                         .SubItems.Add(numcode) '编号
                         .SubItems.Add(goodsname)
                         .SubItems.Add(goodscolor)
                         .SubItems.Add(price)
-                        .SubItems.Add(number)
-                        .SubItems.Add(amout1)
+                        .SubItems.Add(goodssize)
+                        .SubItems.Add(amount)
                         .SubItems.Add(detailedpage)
                     End With
                     Me.LVcontent.Items.Add(lvitem)
@@ -555,10 +555,10 @@ Public Class frmmain
 
                 Next
                 Me.lbllog.Text = "当前页面共用时" & t & "秒"
-                Me.TextBox5.Text = Me.TextBox5.Text + m_sourceUrl1.Count
+                Me.TextBox5.Text = Me.TextBox5.Text + orders.Count
                 Me.TextBox4.Text = Me.LVcontent.Items.Count
                 Me.TextBox1.Text = total
-                Me.TextBox2.Text = Me.TextBox2.Text + tototal
+                Me.TextBox2.Text = Me.TextBox2.Text + ordertotal
                 Me.TextBox3.Text = Me.TextBox3.Text + totalpost
 
             End If
@@ -589,9 +589,9 @@ Public Class frmmain
         End Try
         'Download
         Dim FileStream As New FileStream("c:\1.txt", FileMode.Create)
-        Dim StremWriter As New StreamWriter(FileStream, System.Text.Encoding.Default)
-        StremWriter.Write(html)
-        StremWriter.Close()
+        Dim StreamWriter As New StreamWriter(FileStream, System.Text.Encoding.Default)
+        StreamWriter.Write(html)
+        StreamWriter.Close()
         FileStream.Close()
 
     End Sub
