@@ -201,7 +201,7 @@ Public Class frmmain
 
             Dim element As HtmlElement
             For Each element In WebBrowser1.Document.GetElementsByTagName("a")
-                If element.OuterHtml.Contains("return changePage('" & 11 & "')") Then
+                If element.OuterHtml.Contains("return changePage('11')") Then
                     element.InvokeMember("click")
                     Exit For
                 End If
