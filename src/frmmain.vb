@@ -577,16 +577,23 @@ Public Class frmmain
 
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-
-        Dim wc As New Net.WebClient
-        Dim html As String
+    ''' <summary>
+    ''' The update site's page for Button1 and Button5, or Nothing after the download's error is shown.
+    ''' </summary>
+    Private Function DownloadUpdatePage() As String
         Try
-            html = System.Text.Encoding.GetEncoding("utf-8").GetString(wc.DownloadData("http://www.onlinedown.net/soft/575840.htm"))
+            Dim wc As New Net.WebClient
+            Return System.Text.Encoding.GetEncoding("utf-8").GetString(wc.DownloadData("http://www.onlinedown.net/soft/575840.htm"))
         Catch ex As Exception
             MsgBox(ex.Message)
-            Exit Sub
+            Return Nothing
         End Try
+    End Function
+
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+
+        Dim html As String = DownloadUpdatePage()
+        If html Is Nothing Then Exit Sub
         'Download
         Dim FileStream As New FileStream("c:\1.txt", FileMode.Create)
         Dim StreamWriter As New StreamWriter(FileStream, System.Text.Encoding.Default)
@@ -607,14 +614,8 @@ Public Class frmmain
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Must match the texts set in frmmain_Load.
         If Button1.Text = "更新内容" Then
-            Dim wc As New Net.WebClient
-            Dim html As String
-            Try
-                html = System.Text.Encoding.GetEncoding("utf-8").GetString(wc.DownloadData("http://www.onlinedown.net/soft/575840.htm"))
-            Catch ex As Exception
-                MsgBox(ex.Message)
-                Exit Sub
-            End Try
+            Dim html As String = DownloadUpdatePage()
+            If html Is Nothing Then Exit Sub
             Dim gengxin As String
             gengxin = System.Text.RegularExpressions.Regex.Match(html, "<div class=""dTxt"">([\S\s]*?)</div>").Groups(1).Value
             gengxin = Replace(gengxin, "<p>", "")
