@@ -29,26 +29,10 @@ Public Class StartTests
         End Try
     End Sub
 
-    ' Sends the update site's requests to a closed port, as when the site cannot be reached.
-    Class NoUpdateSite
-        Implements IWebProxy
-        ReadOnly kept As IWebProxy = WebRequest.DefaultWebProxy
-
-        Public Function GetProxy(ByVal destination As Uri) As Uri Implements IWebProxy.GetProxy
-            Return If(destination.Host = "www.onlinedown.net", New Uri("http://127.0.0.1:1/"), kept.GetProxy(destination))
-        End Function
-
-        Public Function IsBypassed(ByVal host As Uri) As Boolean Implements IWebProxy.IsBypassed
-            Return False
-        End Function
-
-        Public Property Credentials As ICredentials Implements IWebProxy.Credentials
-    End Class
-
     <Fact>
     Sub WithoutTheUpdateSiteTheWindowOpensAndTheButtonSaysSo()
         Dim kept As IWebProxy = WebRequest.DefaultWebProxy
-        WebRequest.DefaultWebProxy = New NoUpdateSite
+        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:1/")
         Try
             Dim form As frmmain = Start()
             Assert.True(form.Visible)

@@ -1,8 +1,9 @@
 ' Stand-in for the browser engine that Mono's WebBrowser control hosts: with MONO_BROWSER_ENGINE=webkit,
 ' Mono.WebBrowser.Manager loads this assembly (mono-webkit) and creates Mono.WebKit.WebBrowser. It shows
 ' nothing and runs no script. It fetches each page with HttpWebRequest (so through http_proxy), keeps its
-' HTML as it came, hands out the page's body and elements by tag, and follows an anchor's href when the
-' anchor is clicked. Members that the program's jobs do not reach do nothing.
+' HTML as it came (a page that it cannot fetch as an empty one), hands out the page's body and elements by
+' tag, and follows an anchor's href when the anchor is clicked. Members that the program's jobs do not reach
+' do nothing.
 Imports System.IO
 Imports System.Net
 Imports System.Reflection
@@ -78,9 +79,13 @@ Namespace Global.Mono.WebKit
         ' Loads url and raises the events by which the control hands out the new document.
         Sub Open(ByVal url As String)
             RaiseEvent LoadStarted(Me, New LoadStartedEventArgs(url, ""))
-            Using reader As New StreamReader(WebRequest.Create(url).GetResponse().GetResponseStream())
-                page = New Node(Me, url, reader.ReadToEnd())
-            End Using
+            Try
+                Using reader As New StreamReader(WebRequest.Create(url).GetResponse().GetResponseStream())
+                    page = New Node(Me, url, reader.ReadToEnd())
+                End Using
+            Catch ex As WebException
+                page = New Node(Me, url, "")
+            End Try
             RaiseEvent LoadCommited(Me, New LoadCommitedEventArgs(url))
             RaiseEvent LoadFinished(Me, New LoadFinishedEventArgs(url))
         End Sub
